@@ -1,0 +1,56 @@
+#Region "Imports"
+
+
+Imports System.Data
+Imports System.Data.OleDb
+Imports THEMEPROCBSFRW.FRW
+Imports TTDataAccess.FRW
+Imports THEMEPROCBS.BEApplicationLayer.FAS
+
+#End Region
+
+Namespace FAS.DAL
+
+''' <summary>
+''' Unlike the other task classes, this one holds no ClsBRValidation instance and no strLogDtTime
+''' field.
+''' </summary>
+Public Class DAL_TaskExecute
+#Region "Variable Declaration"
+    Private DSObj As DataSet
+    Private dsOM As New DataSet
+    Private strLang As String = "en-US"
+
+    Dim p_Result As Integer
+    Dim intResult As Integer
+
+    Dim colParam As Collection
+    Dim colParamName As Collection
+    ''' <summary>
+    ''' The array is Nothing until sized, so indexing it first throws NullReferenceException.
+    ''' </summary>
+    Dim ColnEntVar As Collection()
+
+    Private strTName As String
+    Private StrErrMsg As String
+    Private XMLSchema As String
+
+    ''' <summary>
+    ''' A bound of 2 gives three slots, indices 0 to 2.
+    ''' </summary>
+    Dim StrRet() As String = New String(2) {}
+    Dim StrLclRet() As String = New String(2) {}
+
+    Private strUnqID, strUsrID, strMnuID, strScrID, strLogDt, strOPRTN As String
+
+    Private objBSyGen As New THEMEPROCBS.THEMEPROCBSGEN.clsTHEMEPROCBSGEN()
+    Private objdb As New TTDataAccess.FRW.TTDataAccess.DataAccess
+    Private objTxn As New TTDataAccess.FRW.TTDataAccess.DAComCon
+    Private objTTDepr As New THEMEPROCBSFRW.FRW.TTDeveloper.StrManip
+    Private objXMLMsg As New THEMEPROCBSFRW.FRW.TTXMLMessage.clsXMLMessage()
+    Private objBConfg As New THEMEPROCBSFRW.FRW.CBS_Config.CBS_Config()
+    Private objUnAuth As New THEMEPROCBSFRW.FRW.TTUnAuthorized.TTUnAuthorized()
+
+#End Region
+End Class
+End Namespace

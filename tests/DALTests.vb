@@ -1,4 +1,5 @@
 Imports System.Reflection
+Imports Npgsql
 Imports THEMEPROCBS.FAS.DAL
 Imports Xunit
 
@@ -24,6 +25,41 @@ Public Class DALTests
             Assert.Equal(strType, CStr(FieldOf(objDAL, "P_strType")))
             Assert.Equal(strType, CStr(FieldOf(objDAL, "objDB").propDBType))
         Next
+    End Sub
+
+    <Fact>
+    Public Sub FnFetchHeadDetlGivesTheRowsOfTheId()
+        Using cn As New NpgsqlConnection(Environment.GetEnvironmentVariable("THEMEPROCBS_CNSTR"))
+            cn.Open()
+            Dim cmd As New NpgsqlCommand("DELETE FROM FAS_GLHEADCODE WHERE UNQID = $1", cn)
+            cmd.Parameters.AddWithValue("TEST-J2")
+            cmd.ExecuteNonQuery()
+            For Each strHead As String In {"HEAD-A", "HEAD-B"}
+                cmd = New NpgsqlCommand("INSERT INTO FAS_GLHEADCODE (UNQID, HEADCODE) VALUES ($1, $2)", cn)
+                cmd.Parameters.AddWithValue("TEST-J2")
+                cmd.Parameters.AddWithValue(strHead)
+                cmd.ExecuteNonQuery()
+            Next
+        End Using
+        Dim arrRet() As String = New DAL_GLHeadCode().FnFetchHeadDetl("TEST-J2")
+        Assert.Equal("-1", arrRet(0))
+        Assert.Contains("HEAD-A", arrRet(1))
+        Assert.Contains("HEAD-B", arrRet(1))
+
+        arrRet = New DAL_GLHeadCode().FnFetchHeadDetl("TEST-NO-ROWS")
+        Assert.Equal("0", arrRet(0))
+        Assert.Null(arrRet(1))
+    End Sub
+
+    <Fact>
+    Public Sub FnFetchHeadDetlRethrowsADatabaseError()
+        Dim strCnStr As String = Environment.GetEnvironmentVariable("THEMEPROCBS_CNSTR")
+        Try
+            Environment.SetEnvironmentVariable("THEMEPROCBS_CNSTR", strCnStr & ";Database=no_such_database")
+            Assert.Throws(Of PostgresException)(Function() New DAL_GLHeadCode().FnFetchHeadDetl("TEST-J2"))
+        Finally
+            Environment.SetEnvironmentVariable("THEMEPROCBS_CNSTR", strCnStr)
+        End Try
     End Sub
 
     Private Function FieldOf(ByVal objDAL As Object, ByVal strName As String) As Object

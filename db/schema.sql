@@ -2,8 +2,8 @@
 -- function stands for the SQL Server procedure). Safe to load again.
 SET client_min_messages = warning;
 CREATE TABLE IF NOT EXISTS FAS_GLHEADCODE (
-    UNQID    varchar(50) NOT NULL,
-    HEADCODE varchar(20) NOT NULL,
+    UNQID    varchar(50),
+    HEADCODE varchar(20),
     HEADDESC varchar(200)
 );
 

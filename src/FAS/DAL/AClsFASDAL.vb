@@ -262,8 +262,8 @@ Public Class DAL_GLHeadCode
     ''' <summary>
     ''' Runs FAS_SGLHEADCODELIST for StrUnqID and returns a three-slot array. Slot 0 is "-1" when
     ''' p_Result is -1, which is set when the first result table has rows, and slot 1 then holds the
-    ''' dataset as XML. A first table with no rows gives "0" and leaves slot 1 Nothing. Slot 2 is
-    ''' never filled.
+    ''' dataset as XML. A first table with no rows, or no table at all, gives "0" and leaves slot 1
+    ''' Nothing. Slot 2 is never filled.
     ''' </summary>
     Public Function FnFetchHeadDetl(ByVal StrUnqID As String) As String()
         Try
@@ -275,6 +275,7 @@ Public Class DAL_GLHeadCode
                 ' Only the first table's row count decides the outcome; any further tables still
                 ' go into the XML.
                 DSObj = .FuncSPRtnDS(StrUnqID, "FAS_SGLHEADCODELIST")
+                p_Result = 0
                 If DSObj.Tables.Count > 0 Then
                     If DSObj.Tables(0).Rows.Count > 0 Then
                         p_Result = -1

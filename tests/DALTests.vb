@@ -32,16 +32,16 @@ Public Class DALTests
         Using cn As New NpgsqlConnection(Environment.GetEnvironmentVariable("THEMEPROCBS_CNSTR"))
             cn.Open()
             Dim cmd As New NpgsqlCommand("DELETE FROM FAS_GLHEADCODE WHERE UNQID = $1", cn)
-            cmd.Parameters.AddWithValue("TEST-J2")
+            cmd.Parameters.AddWithValue("TEST-HEAD")
             cmd.ExecuteNonQuery()
             For Each strHead As String In {"HEAD-A", "HEAD-B"}
                 cmd = New NpgsqlCommand("INSERT INTO FAS_GLHEADCODE (UNQID, HEADCODE) VALUES ($1, $2)", cn)
-                cmd.Parameters.AddWithValue("TEST-J2")
+                cmd.Parameters.AddWithValue("TEST-HEAD")
                 cmd.Parameters.AddWithValue(strHead)
                 cmd.ExecuteNonQuery()
             Next
         End Using
-        Dim arrRet() As String = New DAL_GLHeadCode().FnFetchHeadDetl("TEST-J2")
+        Dim arrRet() As String = New DAL_GLHeadCode().FnFetchHeadDetl("TEST-HEAD")
         Assert.Equal("-1", arrRet(0))
         Assert.Contains("HEAD-A", arrRet(1))
         Assert.Contains("HEAD-B", arrRet(1))
@@ -56,7 +56,7 @@ Public Class DALTests
         Dim strCnStr As String = Environment.GetEnvironmentVariable("THEMEPROCBS_CNSTR")
         Try
             Environment.SetEnvironmentVariable("THEMEPROCBS_CNSTR", strCnStr & ";Database=no_such_database")
-            Assert.Throws(Of PostgresException)(Function() New DAL_GLHeadCode().FnFetchHeadDetl("TEST-J2"))
+            Assert.Throws(Of PostgresException)(Function() New DAL_GLHeadCode().FnFetchHeadDetl("TEST-HEAD"))
         Finally
             Environment.SetEnvironmentVariable("THEMEPROCBS_CNSTR", strCnStr)
         End Try

@@ -267,7 +267,7 @@ Public Class DAL_GLHeadCode
     ''' </summary>
     Public Function FnFetchHeadDetl(ByVal StrUnqID As String) As String()
         Try
-            Dim arrInput(2) As String
+            Dim arrRet(2) As String
             DSObj = New DataSet
             With objTxn
                 colParamName = New Collection
@@ -287,14 +287,14 @@ Public Class DAL_GLHeadCode
 
             ' Any value other than -1 yields "0" with no XML.
             If p_Result <> -1 Then
-                arrInput(0) = "0"
+                arrRet(0) = "0"
 
             Else
-                arrInput(0) = "-1"
+                arrRet(0) = "-1"
                 ' Serialised before Finally clears DSObj, so the returned XML is unaffected.
-                arrInput(1) = objTTDepr.FnDSToXML(DSObj)
+                arrRet(1) = objTTDepr.FnDSToXML(DSObj)
             End If
-            Return arrInput
+            Return arrRet
         Catch
             Throw
         Finally

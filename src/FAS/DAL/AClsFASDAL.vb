@@ -268,7 +268,6 @@ Public Class DAL_GLHeadCode
     Public Function FnFetchHeadDetl(ByVal StrUnqID As String) As String()
         Try
             Dim arrRet(2) As String
-            DSObj = New DataSet
             With objTxn
                 colParamName = New Collection
                 colParam = New Collection
